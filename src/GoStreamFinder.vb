@@ -56,6 +56,8 @@ Module GoStreamFinder
         End If
 
         Dim options As New ParallelOptions() With {.MaxDegreeOfParallelism = 40}
+        ' At most this many probes run at once; the others wait without holding a thread.
+        Dim throttle As New Threading.SemaphoreSlim(options.MaxDegreeOfParallelism)
 
         GetIPRange(maszk, maszk2)
 
@@ -65,6 +67,7 @@ Module GoStreamFinder
 
             tasks.Add(Task.Run(Async Function()
 
+                                   Await throttle.WaitAsync()
                                    Try
 
                                        Dim pingSender As New System.Net.NetworkInformation.Ping()
@@ -93,6 +96,8 @@ Module GoStreamFinder
                                        End If
 
                                    Catch ex As Exception
+                                   Finally
+                                       throttle.Release()
                                    End Try
 
                                End Function))

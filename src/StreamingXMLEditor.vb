@@ -141,7 +141,8 @@ Public Class StreamingXMLEditor
 
 
     Private Sub PlatformComboBox_SelectedIndexChanged(sender As Object, e As EventArgs) Handles PlatformComboBox.SelectedIndexChanged
-        ' Requires a selected item; SelectedItem is Nothing right after the item list is emptied.
+        ' Removing or clearing items raises this with no item selected: then there is nothing to show.
+        If PlatformComboBox.SelectedItem Is Nothing Then Exit Sub
         Dim selectedPlatform As String = PlatformComboBox.SelectedItem.ToString()
 
         ' Az aktuális "service" csomópont megtalálása
