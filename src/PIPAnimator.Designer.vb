@@ -57,9 +57,9 @@ Partial Class PIPAnimator
         SelectFileButton.FlatStyle = FlatStyle.Flat
         SelectFileButton.Font = New Font("Segoe UI", 9F)
         SelectFileButton.ForeColor = SystemColors.ButtonFace
-        SelectFileButton.Location = New Point(12, 42)
+        SelectFileButton.Location = New Point(12, 40)
         SelectFileButton.Name = "SelectFileButton"
-        SelectFileButton.Size = New Size(70, 23)
+        SelectFileButton.Size = New Size(80, 27)
         SelectFileButton.TabIndex = 0
         SelectFileButton.Text = "Add XML"
         SelectFileButton.UseVisualStyleBackColor = False
@@ -70,10 +70,10 @@ Partial Class PIPAnimator
         XMLPathTextBox.BorderStyle = BorderStyle.None
         XMLPathTextBox.Font = New Font("Segoe UI", 10F)
         XMLPathTextBox.ForeColor = Color.Lime
-        XMLPathTextBox.Location = New Point(88, 42)
+        XMLPathTextBox.Location = New Point(98, 42)
         XMLPathTextBox.Name = "XMLPathTextBox"
         XMLPathTextBox.ReadOnly = True
-        XMLPathTextBox.Size = New Size(393, 23)
+        XMLPathTextBox.Size = New Size(383, 23)
         XMLPathTextBox.TabIndex = 1
         XMLPathTextBox.Text = " ..."
         ' 
