@@ -126,7 +126,7 @@ Public Class PIPAnimator
     End Sub
 
     Private Sub SaveMacroButton_Click(sender As Object, e As EventArgs) Handles SaveMacroButton.Click
-        If macroElement Is Nothing OrElse xmlDoc Is Nothing Then
+        If macroElement Is Nothing Then
             MessageLabel.Text = "Please create the macro first."
             Exit Sub
         End If
