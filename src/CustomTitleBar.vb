@@ -137,6 +137,7 @@ Module CustomTitleBar
 
         ' Az ablak megjelenítése
         helpForm.ShowDialog()
+        helpForm.Dispose()
     End Sub
 
     Private Sub TitleBar_MouseDown(sender As Object, e As MouseEventArgs)

@@ -8,8 +8,8 @@ Imports System.Xml
 
 Module FTPReader
     ''' <summary>
-    ''' Loads the device settings into StreamingXMLEditor.xmlDoc. Every exception is caught below
-    ''' without being rethrown.
+    ''' Loads the device settings into StreamingXMLEditor.xmlDoc. An exception is caught below and
+    ''' shown; the document is then left empty, so no earlier file's platforms stay in it.
     ''' </summary>
     Public Sub ReadFileFromFTP()
 
@@ -43,7 +43,8 @@ Module FTPReader
 
             End Using
         Catch ex As Exception
-
+            StreamingXMLEditor.xmlDoc = New XmlDocument()
+            MessageBox.Show("Hiba történt az XML fájl betöltésekor: " & ex.Message)
         End Try
 
     End Sub

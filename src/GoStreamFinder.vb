@@ -8,6 +8,9 @@ Module GoStreamFinder
 
         Dim ipRange As New List(Of String)
 
+        ' An address that is not four numbers gives an empty range, so nothing is probed.
+        If Not {startIP, endIP}.All(Function(ip) ip.Split(".").Length = 4 AndAlso ip.Split(".").All(Function(x) Integer.TryParse(x, New Integer))) Then Return ipRange
+
         Dim startOctets = startIP.Split(".").Select(Function(x) Integer.Parse(x)).ToArray()
         Dim endOctets = endIP.Split(".").Select(Function(x) Integer.Parse(x)).ToArray()
 
@@ -70,12 +73,14 @@ Module GoStreamFinder
                                    Await throttle.WaitAsync()
                                    Try
 
-                                       Dim pingSender As New System.Net.NetworkInformation.Ping()
+                                       Dim reply As PingReply
+                                       Using pingSender As New System.Net.NetworkInformation.Ping()
 
-                                       Dim timeout As Integer = 300
-                                       ' The send blocks its pool thread for up to 300 ms;
-                                       ' Task.Run keeps that off the caller's thread.
-                                       Dim reply As PingReply = pingSender.Send(ipAddress, timeout)
+                                           Dim timeout As Integer = 300
+                                           ' The send blocks its pool thread for up to 300 ms;
+                                           ' Task.Run keeps that off the caller's thread.
+                                           reply = pingSender.Send(ipAddress, timeout)
+                                       End Using
 
                                        If reply.Status = IPStatus.Success Then
 

@@ -138,9 +138,11 @@ Public Class NewPlatformForm
         Dim firstServiceElement As XmlNode = StreamingXMLEditor.xmlDoc.SelectSingleNode("//service")
 
         ' The entry is placed before the first service in document order. If the document has no
-        ' service element, nothing is inserted.
+        ' service element, it is added to the root element.
         If firstServiceElement IsNot Nothing AndAlso firstServiceElement.ParentNode IsNot Nothing Then
             firstServiceElement.ParentNode.InsertBefore(newServiceElement, firstServiceElement)
+        ElseIf StreamingXMLEditor.xmlDoc.DocumentElement IsNot Nothing Then
+            StreamingXMLEditor.xmlDoc.DocumentElement.AppendChild(newServiceElement)
         End If
 
         MessageLabel.Text = "New platform added."

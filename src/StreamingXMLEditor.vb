@@ -373,8 +373,8 @@ Public Class StreamingXMLEditor
     End Sub
 
     Private Sub NewPlatformButton_Click(sender As Object, e As EventArgs) Handles NewPlatformButton.Click
-        ' The check is on the file path, not on whether a document is loaded.
-        If xmlFilePath = "" Then
+        ' A loaded document is needed, from a local file or from the switcher.
+        If xmlDoc Is Nothing OrElse xmlDoc.DocumentElement Is Nothing Then
             MessageLabel.Text = "Please add an XML file first."
             Exit Sub
         End If
@@ -455,9 +455,9 @@ Public Class StreamingXMLEditor
     Private Async Sub CheckRunningGoStreamFinder()
         'ELEJE --> Ha el van indítva a GoStreamFinder és a ip kereses true, akkor gombok enabled
         Try
-            ' The loop never ends on its own. Each call from VisibleChanged starts one more 500 ms
-            ' poll that runs on the UI thread after Await.
-            Do
+            ' The 500 ms poll runs on the UI thread after Await while the form is visible; each show
+            ' starts it again, and a hide or close ends it.
+            Do While Visible
                 Select Case True
                     Case (GostreamXMLEditor.IPKereses = True Or GoStreamFinder.GoStreamFinderStatus = False)
                         XMLLocationRadioButton2.Enabled = False

@@ -45,6 +45,12 @@ Public Class MainWindowTests
                 Assert.Equal("Not found.", window.GSDIPComboBox.Text)
                 Assert.Empty(window.GSDIPComboBox.Items)
                 Assert.False(GoStreamFinder.GoStreamFinderStatus)
+
+                ' The chosen address cleared, Connect probes nothing and comes back.
+                window.GSDManualPTextBox.Text = ""
+                Click(window.ReConnectButton)
+                Assert.True(PumpUntil(Function() window.ReConnectButton.Enabled))
+                Assert.Equal("Not found.", window.GSDIPComboBox.Text)
             End Sub)
     End Sub
 

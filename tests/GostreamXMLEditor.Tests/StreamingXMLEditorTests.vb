@@ -53,6 +53,20 @@ Public Class StreamingXMLEditorTests
     <Fact>
     Public Sub SwitcherOnLanReadsItsStreamingXmlOverFtp()
         Run(Sub()
+                ' No switcher answers at 127.0.0.2: the error is shown and the local file's platforms go.
+                Dim local = OpenLocalFile(Nothing)
+                GostreamXMLEditor.GSDIPAddress = "127.0.0.2"
+                GostreamXMLEditor.IPKereses = False
+                Dim shown = False
+                WhenDialogOpens(Sub(box)
+                                    shown = True
+                                    box.Close()
+                                End Sub)
+                local.XMLLocationRadioButton2.Checked = True
+                Assert.True(shown)
+                Assert.Empty(local.PlatformComboBox.Items)
+                local.Close()
+
                 Dim editor = OpenSwitcher()
                 Assert.Equal("127.0.0.1", editor.GSDIPAddressLabel.Text)
                 Assert.Equal("XML file is loaded.", editor.MessageLabel.Text)
