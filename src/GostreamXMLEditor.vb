@@ -106,7 +106,7 @@ Public Class GostreamXMLEditor
         Next
     End Sub
 
-    Private Async Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Async Sub GostreamXMLEditor_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         CustomTitleBar.CreateCustomTitleBar(Me, "FENVONEX▶ Gotream XML Editor")
         ' Checking this raises its CheckedChanged handler, which copies any existing list
         ' selection into GSDIPAddress.

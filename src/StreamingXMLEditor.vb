@@ -7,12 +7,12 @@ Public Class StreamingXMLEditor
 
     ''' <summary>
     ''' Shared, so every instance of this form and other code works on one document. It is created
-    ''' in Form1_Load before any load call.
+    ''' in StreamingXMLEditor_Load before any load call.
     ''' </summary>
     Public Shared xmlDoc As XmlDocument
     Private xmlFilePath As String = String.Empty
 
-    Private Sub GostreamXMLEditor_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+    Private Sub StreamingXMLEditor_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
         If Me.Visible = True Then
             If XMLLocationRadioButton1.Checked = True Then
                 ' The handlers are called with Nothing to replay loading for the chosen source
@@ -54,7 +54,7 @@ Public Class StreamingXMLEditor
 
     End Sub
 
-    Private Async Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Async Sub StreamingXMLEditor_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         CustomTitleBar.CreateCustomTitleBar(Me, "GoStream Streaming XML Editor") 'Titlebar létrehozása
         xmlDoc = New XmlDocument()
     End Sub
