@@ -40,7 +40,7 @@ Module GoStreamFinder
 
         GoStreamFinderStatus = False
 
-        If GostreamXMLEditor.IPSettingsRadioButton1.Checked Then
+        If GostreamXMLEditor.ManualIPRadioButton.Checked Then
             '					Manuallis
             maszk = GostreamXMLEditor.GSDManualPTextBox.Text
             ' Both ends are the same address, so only that one address is probed.
@@ -139,7 +139,7 @@ Module GoStreamFinder
 
         GostreamXMLEditor.ReConnectButton.Enabled = True
 
-        GostreamXMLEditor.IPSettingsRadioButton2.Enabled = True
+        GostreamXMLEditor.LanSwitchersRadioButton.Enabled = True
 
         GostreamXMLEditor.IPKereses = False
 

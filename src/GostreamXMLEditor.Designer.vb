@@ -30,8 +30,8 @@ Partial Class GostreamXMLEditor
         GSDManualPTextBox = New TextBox()
         ReConnectButton = New Button()
         GSDIPComboBox = New ComboBox()
-        IPSettingsRadioButton1 = New RadioButton()
-        IPSettingsRadioButton2 = New RadioButton()
+        ManualIPRadioButton = New RadioButton()
+        LanSwitchersRadioButton = New RadioButton()
         Label1 = New Label()
         HelpButton = New Button()
 
@@ -81,8 +81,8 @@ Partial Class GostreamXMLEditor
         GroupBox1.Controls.Add(GSDManualPTextBox)
         GroupBox1.Controls.Add(ReConnectButton)
         GroupBox1.Controls.Add(GSDIPComboBox)
-        GroupBox1.Controls.Add(IPSettingsRadioButton1)
-        GroupBox1.Controls.Add(IPSettingsRadioButton2)
+        GroupBox1.Controls.Add(ManualIPRadioButton)
+        GroupBox1.Controls.Add(LanSwitchersRadioButton)
         GroupBox1.Font = New Font("Segoe UI", 12F)
         GroupBox1.ForeColor = SystemColors.ButtonFace
         GroupBox1.Location = New Point(12, 214)
@@ -129,29 +129,29 @@ Partial Class GostreamXMLEditor
         GSDIPComboBox.TabIndex = 3
         GSDIPComboBox.Text = "Searching ..."
         ' 
-        ' IPSettingsRadioButton1
+        ' ManualIPRadioButton
         ' 
-        IPSettingsRadioButton1.AutoSize = True
-        IPSettingsRadioButton1.Font = New Font("Segoe UI", 12F)
-        IPSettingsRadioButton1.ForeColor = SystemColors.ButtonFace
-        IPSettingsRadioButton1.Location = New Point(31, 45)
-        IPSettingsRadioButton1.Name = "IPSettingsRadioButton1"
-        IPSettingsRadioButton1.Size = New Size(158, 25)
-        IPSettingsRadioButton1.TabIndex = 5
-        IPSettingsRadioButton1.Text = "Manual IP address:"
-        IPSettingsRadioButton1.UseVisualStyleBackColor = True
+        ManualIPRadioButton.AutoSize = True
+        ManualIPRadioButton.Font = New Font("Segoe UI", 12F)
+        ManualIPRadioButton.ForeColor = SystemColors.ButtonFace
+        ManualIPRadioButton.Location = New Point(31, 45)
+        ManualIPRadioButton.Name = "ManualIPRadioButton"
+        ManualIPRadioButton.Size = New Size(158, 25)
+        ManualIPRadioButton.TabIndex = 5
+        ManualIPRadioButton.Text = "Manual IP address:"
+        ManualIPRadioButton.UseVisualStyleBackColor = True
         ' 
-        ' IPSettingsRadioButton2
+        ' LanSwitchersRadioButton
         ' 
-        IPSettingsRadioButton2.AutoSize = True
-        IPSettingsRadioButton2.Font = New Font("Segoe UI", 12F)
-        IPSettingsRadioButton2.ForeColor = SystemColors.ButtonFace
-        IPSettingsRadioButton2.Location = New Point(31, 100)
-        IPSettingsRadioButton2.Name = "IPSettingsRadioButton2"
-        IPSettingsRadioButton2.Size = New Size(225, 25)
-        IPSettingsRadioButton2.TabIndex = 6
-        IPSettingsRadioButton2.Text = "GoStream switchers on LAN:"
-        IPSettingsRadioButton2.UseVisualStyleBackColor = True
+        LanSwitchersRadioButton.AutoSize = True
+        LanSwitchersRadioButton.Font = New Font("Segoe UI", 12F)
+        LanSwitchersRadioButton.ForeColor = SystemColors.ButtonFace
+        LanSwitchersRadioButton.Location = New Point(31, 100)
+        LanSwitchersRadioButton.Name = "LanSwitchersRadioButton"
+        LanSwitchersRadioButton.Size = New Size(225, 25)
+        LanSwitchersRadioButton.TabIndex = 6
+        LanSwitchersRadioButton.Text = "GoStream switchers on LAN:"
+        LanSwitchersRadioButton.UseVisualStyleBackColor = True
         ' 
         ' Label1
         ' 
@@ -205,8 +205,8 @@ Partial Class GostreamXMLEditor
     Friend WithEvents GSDManualPTextBox As TextBox
     Friend WithEvents ReConnectButton As Button
     Friend WithEvents GSDIPComboBox As ComboBox
-    Friend WithEvents IPSettingsRadioButton1 As System.Windows.Forms.RadioButton
-    Friend WithEvents IPSettingsRadioButton2 As System.Windows.Forms.RadioButton
+    Friend WithEvents ManualIPRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents LanSwitchersRadioButton As System.Windows.Forms.RadioButton
     Friend WithEvents Label1 As Label
     Friend WithEvents HelpButton As Button
 End Class

@@ -24,7 +24,7 @@ Public Class GostreamXMLEditor
 
         ' In manual mode the typed text must pass the IPv4 check before it becomes GSDIPAddress,
         ' so the editor label never shows an invalid address.
-        If IPSettingsRadioButton1.Checked = True Then
+        If ManualIPRadioButton.Checked = True Then
             If IsValidIPAddress(GSDManualPTextBox.Text) Then
                 IPKereses = True
                 GSDIPAddress = GSDManualPTextBox.Text
@@ -110,7 +110,7 @@ Public Class GostreamXMLEditor
         CustomTitleBar.CreateCustomTitleBar(Me, "FENVONEX▶ Gotream XML Editor")
         ' Checking this raises its CheckedChanged handler, which copies any existing list
         ' selection into GSDIPAddress.
-        IPSettingsRadioButton2.Checked = True
+        LanSwitchersRadioButton.Checked = True
         Call SetIPAddress()
 
         Dim updateCheckTask As Task = Task.Run(Sub() CheckForUpdateAsync())
@@ -203,7 +203,7 @@ Public Class GostreamXMLEditor
     Private Sub GSDManualPTextBox_KeyDown(sender As Object, e As KeyEventArgs) Handles GSDManualPTextBox.KeyDown
         ' Pressing Enter with invalid text does nothing and shows no message.
         If e.KeyCode = Keys.Enter AndAlso IsValidIPAddress(GSDManualPTextBox.Text) Then
-            IPSettingsRadioButton1.Checked = True
+            ManualIPRadioButton.Checked = True
             Call GoStreamFinder.FinderMainAsync
 
             GSDIPAddress = GSDManualPTextBox.Text
@@ -213,26 +213,26 @@ Public Class GostreamXMLEditor
     Private Sub GSDIPComboBox_SelectedIndexChanged(sender As Object, e As EventArgs) Handles GSDIPComboBox.SelectedIndexChanged
         ' A list choice is ignored while manual mode is active, so it cannot overwrite a typed
         ' address.
-        If GSDIPComboBox.SelectedItem IsNot Nothing AndAlso IPSettingsRadioButton2.Checked Then
+        If GSDIPComboBox.SelectedItem IsNot Nothing AndAlso LanSwitchersRadioButton.Checked Then
             GSDIPAddress = GSDIPComboBox.SelectedItem.ToString()
         End If
 
     End Sub
 
-    Private Sub IPSettingsRadioButton1_CheckedChanged(sender As Object, e As EventArgs) Handles IPSettingsRadioButton1.CheckedChanged
-        If IPSettingsRadioButton1.Checked Then
+    Private Sub ManualIPRadioButton_CheckedChanged(sender As Object, e As EventArgs) Handles ManualIPRadioButton.CheckedChanged
+        If ManualIPRadioButton.Checked Then
             If IsValidIPAddress(GSDManualPTextBox.Text) Then
                 GSDIPAddress = GSDManualPTextBox.Text
             Else
                 MessageBox.Show("Invalid IP format.")
-                ' Invalid manual text falls back to LAN mode. This unchecks radio button 1 and
+                ' Invalid manual text falls back to LAN mode. This unchecks the manual button and
                 ' re-enters this handler with Checked False, which ends there.
-                IPSettingsRadioButton2.Checked = True
+                LanSwitchersRadioButton.Checked = True
             End If
         End If
     End Sub
 
-    Private Sub IPSettingsRadioButton2_CheckedChanged(sender As Object, e As EventArgs) Handles IPSettingsRadioButton2.CheckedChanged
+    Private Sub LanSwitchersRadioButton_CheckedChanged(sender As Object, e As EventArgs) Handles LanSwitchersRadioButton.CheckedChanged
         If GSDIPComboBox.SelectedItem IsNot Nothing Then
             GSDIPAddress = GSDIPComboBox.SelectedItem.ToString()
         End If

@@ -22,24 +22,24 @@ Partial Class HelpForm
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
-        TextBox1 = New TextBox()
+        HelpTextBox = New TextBox()
         SuspendLayout()
         ' 
-        ' TextBox1
+        ' HelpTextBox
         ' 
-        TextBox1.BackColor = Color.FromArgb(CByte(64), CByte(64), CByte(64))
-        TextBox1.BorderStyle = BorderStyle.None
-        TextBox1.Dock = DockStyle.Fill
-        TextBox1.Font = New Font("Segoe UI", 12F)
-        TextBox1.ForeColor = SystemColors.ButtonFace
-        TextBox1.Location = New Point(0, 0)
-        TextBox1.Margin = New Padding(45)
-        TextBox1.Multiline = True
-        TextBox1.Name = "TextBox1"
-        TextBox1.ReadOnly = True
-        TextBox1.ScrollBars = ScrollBars.Vertical
-        TextBox1.Size = New Size(731, 572)
-        TextBox1.TabIndex = 0
+        HelpTextBox.BackColor = Color.FromArgb(CByte(64), CByte(64), CByte(64))
+        HelpTextBox.BorderStyle = BorderStyle.None
+        HelpTextBox.Dock = DockStyle.Fill
+        HelpTextBox.Font = New Font("Segoe UI", 12F)
+        HelpTextBox.ForeColor = SystemColors.ButtonFace
+        HelpTextBox.Location = New Point(0, 0)
+        HelpTextBox.Margin = New Padding(45)
+        HelpTextBox.Multiline = True
+        HelpTextBox.Name = "HelpTextBox"
+        HelpTextBox.ReadOnly = True
+        HelpTextBox.ScrollBars = ScrollBars.Vertical
+        HelpTextBox.Size = New Size(731, 572)
+        HelpTextBox.TabIndex = 0
         ' 
         ' HelpForm
         ' 
@@ -47,12 +47,12 @@ Partial Class HelpForm
         AutoScaleMode = AutoScaleMode.Font
         BackColor = Color.FromArgb(CByte(64), CByte(64), CByte(64))
         ClientSize = New Size(731, 572)
-        Controls.Add(TextBox1)
+        Controls.Add(HelpTextBox)
         Name = "HelpForm"
         Text = "HelpForm"
         ResumeLayout(False)
         PerformLayout()
     End Sub
 
-    Friend WithEvents TextBox1 As TextBox
+    Friend WithEvents HelpTextBox As TextBox
 End Class

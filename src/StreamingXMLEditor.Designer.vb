@@ -44,12 +44,12 @@ Partial Class StreamingXMLEditor
         MessageLabel = New Label()
         DeletePlatformButton = New Button()
         GroupBox1 = New GroupBox()
-        XMLLocationRadioButton1 = New RadioButton()
-        XMLLocationRadioButton2 = New RadioButton()
+        LocalXMLRadioButton = New RadioButton()
+        SwitcherXMLRadioButton = New RadioButton()
         GSDIPAddressLabel = New Label()
         GroupBox2 = New GroupBox()
         XMLPathTextBox = New TextBox()
-        Button1 = New Button()
+        LoadServicesTestButton = New Button()
         GroupBox1.SuspendLayout()
         GroupBox2.SuspendLayout()
         SuspendLayout()
@@ -322,27 +322,27 @@ Partial Class StreamingXMLEditor
         GroupBox1.TabStop = False
         GroupBox1.Text = "Platform"
         ' 
-        ' XMLLocationRadioButton1
+        ' LocalXMLRadioButton
         ' 
-        XMLLocationRadioButton1.AutoSize = True
-        XMLLocationRadioButton1.Font = New Font("Segoe UI", 12F)
-        XMLLocationRadioButton1.Location = New Point(17, 38)
-        XMLLocationRadioButton1.Name = "XMLLocationRadioButton1"
-        XMLLocationRadioButton1.Size = New Size(14, 13)
-        XMLLocationRadioButton1.TabIndex = 43
-        XMLLocationRadioButton1.UseVisualStyleBackColor = True
+        LocalXMLRadioButton.AutoSize = True
+        LocalXMLRadioButton.Font = New Font("Segoe UI", 12F)
+        LocalXMLRadioButton.Location = New Point(17, 38)
+        LocalXMLRadioButton.Name = "LocalXMLRadioButton"
+        LocalXMLRadioButton.Size = New Size(14, 13)
+        LocalXMLRadioButton.TabIndex = 43
+        LocalXMLRadioButton.UseVisualStyleBackColor = True
         ' 
-        ' XMLLocationRadioButton2
+        ' SwitcherXMLRadioButton
         ' 
-        XMLLocationRadioButton2.AutoSize = True
-        XMLLocationRadioButton2.Font = New Font("Segoe UI", 12F)
-        XMLLocationRadioButton2.Location = New Point(17, 69)
-        XMLLocationRadioButton2.Name = "XMLLocationRadioButton2"
-        XMLLocationRadioButton2.Size = New Size(144, 25)
-        XMLLocationRadioButton2.TabIndex = 44
-        XMLLocationRadioButton2.Text = "Switcher on LAN"
-        XMLLocationRadioButton2.TextAlign = ContentAlignment.MiddleCenter
-        XMLLocationRadioButton2.UseVisualStyleBackColor = True
+        SwitcherXMLRadioButton.AutoSize = True
+        SwitcherXMLRadioButton.Font = New Font("Segoe UI", 12F)
+        SwitcherXMLRadioButton.Location = New Point(17, 69)
+        SwitcherXMLRadioButton.Name = "SwitcherXMLRadioButton"
+        SwitcherXMLRadioButton.Size = New Size(144, 25)
+        SwitcherXMLRadioButton.TabIndex = 44
+        SwitcherXMLRadioButton.Text = "Switcher on LAN"
+        SwitcherXMLRadioButton.TextAlign = ContentAlignment.MiddleCenter
+        SwitcherXMLRadioButton.UseVisualStyleBackColor = True
         ' 
         ' GSDIPAddressLabel
         ' 
@@ -361,8 +361,8 @@ Partial Class StreamingXMLEditor
         ' GroupBox2
         ' 
         GroupBox2.Controls.Add(XMLPathTextBox)
-        GroupBox2.Controls.Add(XMLLocationRadioButton1)
-        GroupBox2.Controls.Add(XMLLocationRadioButton2)
+        GroupBox2.Controls.Add(LocalXMLRadioButton)
+        GroupBox2.Controls.Add(SwitcherXMLRadioButton)
         GroupBox2.Controls.Add(GSDIPAddressLabel)
         GroupBox2.Controls.Add(SelectFileButton)
         GroupBox2.Font = New Font("Segoe UI", 12F)
@@ -389,19 +389,19 @@ Partial Class StreamingXMLEditor
         XMLPathTextBox.TabIndex = 49
         XMLPathTextBox.Text = " ..."
         ' 
-        ' Button1
+        ' LoadServicesTestButton
         ' 
-        Button1.BackColor = Color.DimGray
-        Button1.FlatAppearance.BorderColor = Color.Black
-        Button1.FlatStyle = FlatStyle.Flat
-        Button1.ForeColor = SystemColors.ButtonFace
-        Button1.Location = New Point(12, 555)
-        Button1.Name = "Button1"
-        Button1.Size = New Size(195, 23)
-        Button1.TabIndex = 50
-        Button1.Text = "LoadServices teszthez"
-        Button1.UseVisualStyleBackColor = False
-        Button1.Visible = False
+        LoadServicesTestButton.BackColor = Color.DimGray
+        LoadServicesTestButton.FlatAppearance.BorderColor = Color.Black
+        LoadServicesTestButton.FlatStyle = FlatStyle.Flat
+        LoadServicesTestButton.ForeColor = SystemColors.ButtonFace
+        LoadServicesTestButton.Location = New Point(12, 555)
+        LoadServicesTestButton.Name = "LoadServicesTestButton"
+        LoadServicesTestButton.Size = New Size(195, 23)
+        LoadServicesTestButton.TabIndex = 50
+        LoadServicesTestButton.Text = "LoadServices teszthez"
+        LoadServicesTestButton.UseVisualStyleBackColor = False
+        LoadServicesTestButton.Visible = False
         ' 
         ' StreamingXMLEditor
         ' 
@@ -409,7 +409,7 @@ Partial Class StreamingXMLEditor
         AutoScaleMode = AutoScaleMode.Font
         BackColor = Color.FromArgb(CByte(64), CByte(64), CByte(64))
         ClientSize = New Size(493, 588)
-        Controls.Add(Button1)
+        Controls.Add(LoadServicesTestButton)
         Controls.Add(GroupBox2)
         Controls.Add(GroupBox1)
         Controls.Add(DeletePlatformButton)
@@ -453,10 +453,10 @@ Partial Class StreamingXMLEditor
     Friend WithEvents MessageLabel As Label
     Friend WithEvents DeletePlatformButton As Button
     Friend WithEvents GroupBox1 As GroupBox
-    Friend WithEvents XMLLocationRadioButton1 As RadioButton
-    Friend WithEvents XMLLocationRadioButton2 As RadioButton
+    Friend WithEvents LocalXMLRadioButton As RadioButton
+    Friend WithEvents SwitcherXMLRadioButton As RadioButton
     Friend WithEvents GSDIPAddressLabel As Label
     Friend WithEvents GroupBox2 As GroupBox
     Friend WithEvents XMLPathTextBox As TextBox
-    Friend WithEvents Button1 As Button
+    Friend WithEvents LoadServicesTestButton As Button
 End Class

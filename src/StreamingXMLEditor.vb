@@ -14,19 +14,19 @@ Public Class StreamingXMLEditor
 
     Private Sub StreamingXMLEditor_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
         If Me.Visible = True Then
-            If XMLLocationRadioButton1.Checked = True Then
+            If LocalXMLRadioButton.Checked = True Then
                 ' The handlers are called with Nothing to replay loading for the chosen source
                 ' each time the form is shown.
-                XMLLocationRadioButton1_CheckedChanged(Nothing, Nothing)
-            ElseIf XMLLocationRadioButton2.Checked = True Then
-                XMLLocationRadioButton2_CheckedChanged(Nothing, Nothing)
+                LocalXMLRadioButton_CheckedChanged(Nothing, Nothing)
+            ElseIf SwitcherXMLRadioButton.Checked = True Then
+                SwitcherXMLRadioButton_CheckedChanged(Nothing, Nothing)
             End If
         End If
         CheckRunningGoStreamFinder()
 
-        If GostreamXMLEditor.IPSettingsRadioButton1.Checked = True Then
+        If GostreamXMLEditor.ManualIPRadioButton.Checked = True Then
             Me.GSDIPAddressLabel.Text = GostreamXMLEditor.GSDManualPTextBox.Text
-        ElseIf GostreamXMLEditor.IPSettingsRadioButton2.Checked = True Then
+        ElseIf GostreamXMLEditor.LanSwitchersRadioButton.Checked = True Then
             Me.GSDIPAddressLabel.Text = CType(GostreamXMLEditor.GSDIPComboBox.SelectedItem, String)
         End If
 
@@ -47,7 +47,7 @@ Public Class StreamingXMLEditor
         End If
 
         ' Hozzáadjuk ezt a két sort
-        XMLLocationRadioButton1.Checked = True
+        LocalXMLRadioButton.Checked = True
         Me.XMLPathTextBox.Text = xmlFilePath
         ' Set even when the dialog was cancelled or loading failed.
         MessageLabel.Text = "XML file is loaded."
@@ -59,8 +59,8 @@ Public Class StreamingXMLEditor
         xmlDoc = New XmlDocument()
     End Sub
 
-    Private Sub XMLLocationRadioButton1_CheckedChanged(sender As Object, e As EventArgs) Handles XMLLocationRadioButton1.CheckedChanged
-        If XMLLocationRadioButton1.Checked Then
+    Private Sub LocalXMLRadioButton_CheckedChanged(sender As Object, e As EventArgs) Handles LocalXMLRadioButton.CheckedChanged
+        If LocalXMLRadioButton.Checked Then
             If xmlFilePath = "" Then
                 Dim fileDialog As New OpenFileDialog()
                 fileDialog.Filter = "XML fájlok (*.xml)|*.xml|Minden fájl (*.*)|*.*"
@@ -85,11 +85,11 @@ Public Class StreamingXMLEditor
         End If
     End Sub
 
-    Private Sub XMLLocationRadioButton2_CheckedChanged(sender As Object, e As EventArgs) Handles XMLLocationRadioButton2.CheckedChanged
-        If XMLLocationRadioButton2.Checked Then
-            If GostreamXMLEditor.IPSettingsRadioButton1.Checked = True Then
+    Private Sub SwitcherXMLRadioButton_CheckedChanged(sender As Object, e As EventArgs) Handles SwitcherXMLRadioButton.CheckedChanged
+        If SwitcherXMLRadioButton.Checked Then
+            If GostreamXMLEditor.ManualIPRadioButton.Checked = True Then
                 Me.GSDIPAddressLabel.Text = GostreamXMLEditor.GSDManualPTextBox.Text
-            ElseIf GostreamXMLEditor.IPSettingsRadioButton2.Checked = True Then
+            ElseIf GostreamXMLEditor.LanSwitchersRadioButton.Checked = True Then
                 Me.GSDIPAddressLabel.Text = CType(GostreamXMLEditor.GSDIPComboBox.SelectedItem, String)
             End If
             ' The switcher file is fetched only while no IP search is running.
@@ -255,7 +255,7 @@ Public Class StreamingXMLEditor
     End Sub
 
     Private Sub SaveXML_Click(sender As Object, e As EventArgs) Handles SaveXML.Click
-        If XMLLocationRadioButton1.Checked Then
+        If LocalXMLRadioButton.Checked Then
             ' Hibakezelés
             If xmlDoc Is Nothing OrElse xmlDoc.DocumentElement Is Nothing Then
                 MessageLabel.Text = "Please add an XML file first."
@@ -293,7 +293,7 @@ Public Class StreamingXMLEditor
 
             ' Sikeres mentés üzenet
             MessageLabel.Text = "XML file successfully saved."
-        ElseIf XMLLocationRadioButton2.Checked Then
+        ElseIf SwitcherXMLRadioButton.Checked Then
             ' "ENTER RTMP NAME HERE" nevű elem törlése
             CleanUpXml()
 
@@ -460,11 +460,11 @@ Public Class StreamingXMLEditor
             Do While Visible
                 Select Case True
                     Case (GostreamXMLEditor.IPKereses = True Or GoStreamFinder.GoStreamFinderStatus = False)
-                        XMLLocationRadioButton2.Enabled = False
+                        SwitcherXMLRadioButton.Enabled = False
                     ' Reached only when IPKereses is False and GoStreamFinderStatus is True; the
                     ' first case takes every other combination.
                     Case (GostreamXMLEditor.IPKereses = False Or GoStreamFinder.GoStreamFinderStatus = True)
-                        XMLLocationRadioButton2.Enabled = True
+                        SwitcherXMLRadioButton.Enabled = True
                         GSDIPAddressLabel.Text = GostreamXMLEditor.GSDIPAddress
 
                 End Select
@@ -477,7 +477,7 @@ Public Class StreamingXMLEditor
 
     'Teszt rész
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub LoadServicesTestButton_Click(sender As Object, e As EventArgs) Handles LoadServicesTestButton.Click
         LoadServices()
     End Sub
 End Class

@@ -9,7 +9,7 @@ Public Class MainWindowTests
                 GostreamXMLEditor.IPcim_auto = "127.0.0.1"
                 GostreamXMLEditor.IPKereses = True
                 Dim window = MainWindow()
-                window.IPSettingsRadioButton2.Checked = True
+                window.LanSwitchersRadioButton.Checked = True
                 Click(window.ReConnectButton)
                 Assert.False(window.ReConnectButton.Enabled)
                 Assert.True(PumpUntil(Function() window.ReConnectButton.Enabled, 120))
@@ -28,10 +28,10 @@ Public Class MainWindowTests
                 GostreamXMLEditor.IPcim_auto = "127.0.0.1"
                 GostreamXMLEditor.GSDIPAddress = "127.0.0.1"
                 Dim window = MainWindow()
-                window.IPSettingsRadioButton2.Checked = True
+                window.LanSwitchersRadioButton.Checked = True
                 window.GSDManualPTextBox.Text = "127.0.0.300"
                 Raise(window.GSDManualPTextBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
-                Assert.True(window.IPSettingsRadioButton2.Checked)
+                Assert.True(window.LanSwitchersRadioButton.Checked)
                 Assert.Equal("127.0.0.1", GostreamXMLEditor.GSDIPAddress)
                 Assert.True(window.ReConnectButton.Enabled)
 
@@ -39,7 +39,7 @@ Public Class MainWindowTests
                 GostreamXMLEditor.IPKereses = True
                 window.GSDManualPTextBox.Text = "127.0.0.2"
                 Raise(window.GSDManualPTextBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
-                Assert.True(window.IPSettingsRadioButton1.Checked)
+                Assert.True(window.ManualIPRadioButton.Checked)
                 Assert.Equal("127.0.0.2", GostreamXMLEditor.GSDIPAddress)
                 Assert.True(PumpUntil(Function() Not GostreamXMLEditor.IPKereses, 30))
                 Assert.Equal("Not found.", window.GSDIPComboBox.Text)
@@ -60,8 +60,8 @@ Public Class MainWindowTests
                 Click(MainWindow().HelpButton)
                 Dim help = Assert.Single(OpenForms(Of HelpForm)())
                 Assert.True(help.Visible)
-                Assert.Contains("PIP macro animator", help.TextBox1.Text)
-                Assert.Contains("- Macro index value: 1-100", help.TextBox1.Text)
+                Assert.Contains("PIP macro animator", help.HelpTextBox.Text)
+                Assert.Contains("- Macro index value: 1-100", help.HelpTextBox.Text)
             End Sub)
     End Sub
 
@@ -69,7 +69,7 @@ Public Class MainWindowTests
     Public Sub StreamingXmlButtonOpensOneEditorWithTheChosenSwitcher()
         Run(Sub()
                 Dim window = MainWindow()
-                window.IPSettingsRadioButton2.Checked = True
+                window.LanSwitchersRadioButton.Checked = True
                 window.GSDIPComboBox.Items.Add("127.0.0.1")
                 window.GSDIPComboBox.SelectedIndex = 0
 

@@ -38,15 +38,15 @@ Public Class StreamingXMLEditorTests
     ''' <summary>Opens an editor on the switcher that the main window found at 127.0.0.1, then chooses "Switcher on LAN".</summary>
     Private Shared Function OpenSwitcher() As StreamingXMLEditor
         Dim window = MainWindow()
-        window.IPSettingsRadioButton2.Checked = True
+        window.LanSwitchersRadioButton.Checked = True
         window.GSDIPComboBox.Items.Add("127.0.0.1")
         window.GSDIPComboBox.SelectedIndex = 0
         GostreamXMLEditor.IPKereses = False
         GoStreamFinder.GoStreamFinderStatus = True
         Click(window.StreamingXMLButton)
         Dim editor = OpenForms(Of StreamingXMLEditor)().Single()
-        Assert.True(PumpUntil(Function() editor.XMLLocationRadioButton2.Enabled))
-        editor.XMLLocationRadioButton2.Checked = True
+        Assert.True(PumpUntil(Function() editor.SwitcherXMLRadioButton.Enabled))
+        editor.SwitcherXMLRadioButton.Checked = True
         Return editor
     End Function
 
@@ -62,7 +62,7 @@ Public Class StreamingXMLEditorTests
                                     shown = True
                                     box.Close()
                                 End Sub)
-                local.XMLLocationRadioButton2.Checked = True
+                local.SwitcherXMLRadioButton.Checked = True
                 Assert.True(shown)
                 Assert.Empty(local.PlatformComboBox.Items)
                 local.Close()
