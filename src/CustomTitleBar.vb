@@ -17,9 +17,8 @@ Module CustomTitleBar
     ''' Makes the form borderless and adds the custom bar. Call it after the form's final width is
     ''' set, because the button positions are computed once from that width.
     ''' </summary>
-    Public Sub CreateCustomTitleBar(form As Form, titleText As String)
+    Public Sub CreateCustomTitleBar(targetForm As Form, titleText As String)
 
-        Dim targetForm = form
         targetForm.FormBorderStyle = FormBorderStyle.None
 
         Dim titleBarPanel As New Panel With {
@@ -154,7 +153,7 @@ Module CustomTitleBar
         If isDragging Then
             ' The form is found from the sender, so the same handler works for any window it is
             ' attached to.
-            Dim targetForm = CType(CType(sender, Control).FindForm(), Form)
+            Dim targetForm = CType(sender, Control).FindForm()
             Dim screenPos = targetForm.PointToScreen(New Point(e.X, e.Y))
             ' Keeps the grabbed point under the cursor. Grabbed at (100, 10) with the cursor at
             ' screen (500, 300), the form moves to (400, 290).

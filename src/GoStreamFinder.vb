@@ -62,8 +62,6 @@ Module GoStreamFinder
         ' At most this many probes run at once; the others wait without holding a thread.
         Dim throttle As New Threading.SemaphoreSlim(options.MaxDegreeOfParallelism)
 
-        GetIPRange(maszk, maszk2)
-
         Dim tasks As New List(Of Task)
 
         For Each ipAddress As String In GetIPRange(maszk, maszk2)

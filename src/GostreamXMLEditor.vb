@@ -113,8 +113,7 @@ Public Class GostreamXMLEditor
         LanSwitchersRadioButton.Checked = True
         Call SetIPAddress()
 
-        Dim updateCheckTask As Task = Task.Run(Sub() CheckForUpdateAsync())
-        Await updateCheckTask
+        Await Task.Run(Sub() CheckForUpdateAsync())
 
         Call GoStreamFinder.FinderMainAsync
 
@@ -176,7 +175,6 @@ Public Class GostreamXMLEditor
                 Dim json As JsonElement = JsonDocument.Parse(response).RootElement
                 Dim verzio As JsonElement
                 If json.TryGetProperty("verzio", verzio) Then
-                    verzio = json.GetProperty("verzio")
                     Dim versionString As String = verzio.GetString()
 
                     ' Ha a verzió string nem üres, konvertáljuk Version objektummá
