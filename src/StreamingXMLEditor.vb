@@ -46,7 +46,6 @@ Public Class StreamingXMLEditor
             End Try
         End If
 
-        ' Hozzáadjuk ezt a két sort
         LocalXMLRadioButton.Checked = True
         Me.XMLPathTextBox.Text = xmlFilePath
         ' Set even when the dialog was cancelled or loading failed.
